@@ -108,7 +108,7 @@ Public Class frmAPSDE_DATA_Request
         ' The XOR covers every byte already in FrameBytes, header included, so it must run after
         ' the length byte is added and before the 0xCC end byte.
         Dim lrc As Byte = &H2
-        For Each hex In FrameBytes
+        For Each hex As Byte() In FrameBytes
             For Each b8 In hex
                 lrc = lrc Xor b8
 
