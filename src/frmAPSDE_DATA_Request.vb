@@ -29,12 +29,7 @@ Public Class frmAPSDE_DATA_Request
         tmpBytes.Clear()
 
         'All the HEx potions togther
-        HexStringsToBytes()
-
-        'adding the LRC
-        tmpBytes.Add(&HCC)
-        FrameBytes.Add(tmpBytes.ToArray)
-        tmpBytes.Clear()
+        If Not HexStringsToBytes() Then Exit Sub
 
         'Placing everything into the request TextBox for Setup
         BytesToHexString(FrameBytes, tmpGpS)
@@ -58,7 +53,7 @@ Public Class frmAPSDE_DATA_Request
         Next
 
     End Sub
-    Private Sub HexStringsToBytes()
+    Private Function HexStringsToBytes() As Boolean
 
         'Converts hexstring to Byte[]
         'The Hexstring is contained within a textbox on screen.
@@ -90,6 +85,7 @@ Public Class frmAPSDE_DATA_Request
             hexString = hexString.Substring(2)
             If hexString.Length Mod 2 <> 0 Then
                 MsgBox("Hex string length must be an even number")
+                Return False
             End If
 
             Dim x As Integer
@@ -106,7 +102,7 @@ Public Class frmAPSDE_DATA_Request
         FrameBytes.Add(FrameControl)
         FrameBytes.AddRange(hexBytes)
         ' The XOR covers every byte already in FrameBytes, header included, so it must run after
-        ' the length byte is added and before the 0xCC end byte.
+        ' the length byte is added.
         Dim lrc As Byte = &H2
         For Each hex As Byte() In FrameBytes
             For Each b8 In hex
@@ -116,10 +112,16 @@ Public Class frmAPSDE_DATA_Request
         Next
         FrameControl = {lrc}
         FrameBytes.Add(FrameControl)
-    End Sub
+        Return True
+    End Function
 
     Private Sub btnContinue_Click(sender As Object, e As EventArgs) Handles btnContinue.Click
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        ' The frame is built afresh from the fields as they stand. A field that cannot be converted
+        ' leaves the request box empty and the dialog open.
+        FrameBytes.Clear()
+        txtAPSDEDATARequest.Text = String.Empty
+        frmAPSDE_DATA_Request_Load(sender, e)
+        If txtAPSDEDATARequest.Text <> String.Empty Then Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
 End Class
