@@ -7,6 +7,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         Public Property Name As String
 
         Friend MustOverride Sub Draw(ByVal Graphics As Graphics)
+        Friend MustOverride Sub Scale(ByVal Factor As SizeF)
     End Class
 
     Public Class LineShape
@@ -19,6 +20,13 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         Friend Overrides Sub Draw(ByVal Graphics As Graphics)
             Graphics.DrawLine(SystemPens.ControlText, X1, Y1, X2, Y2)
         End Sub
+
+        Friend Overrides Sub Scale(ByVal Factor As SizeF)
+            X1 = CInt(X1 * Factor.Width)
+            X2 = CInt(X2 * Factor.Width)
+            Y1 = CInt(Y1 * Factor.Height)
+            Y2 = CInt(Y2 * Factor.Height)
+        End Sub
     End Class
 
     Public Class ShapeContainer
@@ -29,6 +37,14 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
             MyBase.OnPaint(e)
             For Each Item As Shape In Shapes
                 Item.Draw(e.Graphics)
+            Next
+        End Sub
+
+        ' The lines move with the form when it scales to its font, as the controls beside them do.
+        Protected Overrides Sub ScaleControl(ByVal Factor As SizeF, ByVal Specified As BoundsSpecified)
+            MyBase.ScaleControl(Factor, Specified)
+            For Each Item As Shape In Shapes
+                Item.Scale(Factor)
             Next
         End Sub
     End Class

@@ -40,6 +40,10 @@ Namespace Global.System.IO.Ports
             Dim SttyError As String = Stty.StandardError.ReadToEnd()
             Stty.WaitForExit()
             If Stty.ExitCode <> 0 Then Close() : Throw New IOException(SttyError.Trim())
+            ' A serial line takes in nothing while it is closed, so what waited in the device is dropped.
+            Dim Stale(255) As Byte
+            Do While Reader.Read(Stale, 0, Stale.Length) > 0
+            Loop
 
             _IsOpen = True
             Dim ReaderThread As New Threading.Thread(AddressOf ReadLoop) With {.IsBackground = True}
