@@ -8,7 +8,7 @@ Public Class SerialCom
     Private ComOpen As Boolean
 
     Private ReadHeader As Boolean
-    Const RxByteArraySize As Integer = 199                          ' Should be large enuf to hold the max. no. of bytes of the longest message
+    Const RxByteArraySize As Integer = 259                          ' Should be large enuf to hold the max. no. of bytes of the longest message: 4 header bytes, 255 payload bytes and the CRC
     Private RxByteArray(RxByteArraySize) As Byte
     Private RxByteArrayLength As Integer
     Private ListBytes As List(Of Byte())
@@ -44,6 +44,7 @@ Public Class SerialCom
             '
         End With
 
+        RemoveHandler GatewayPort.DataReceived, AddressOf DataReceivedEventHandler     ' Added once however often the port is opened
         AddHandler GatewayPort.DataReceived, AddressOf DataReceivedEventHandler
 
         Try
@@ -97,7 +98,7 @@ Public Class SerialCom
             ' It works no matter what is ComPort.ReceivedBytesThreshold value (studied using HyperTerminal)
             '
             Try
-                NoBytes = GatewayPort.BytesToRead                                               ' Because the GatewayPort.ReceivedBytesThreshold is a minimum value
+                NoBytes = Math.Min(GatewayPort.BytesToRead, RxByteArray.Length - RxByteArrayLength) ' Because the GatewayPort.ReceivedBytesThreshold is a minimum value; no more than the array has room for
                 ' New bytes are appended after any partial frame left from the previous event, so
                 ' a frame split over several events is rebuilt here.
                 NoBytesRead = GatewayPort.Read(RxByteArray, RxByteArrayLength, NoBytes)
@@ -140,6 +141,8 @@ Public Class SerialCom
                         NoBytesToRead = HeaderLength
                     End If
                 End While
+                ' What did not fit in the array is read now that the frames above made room.
+                If GatewayPort.BytesToRead > 0 Then DataReceivedEventHandler(sender, e)
             Catch UnhandledException As Exception
                 MsgBox("read " & UnhandledException.Message)
             End Try

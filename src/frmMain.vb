@@ -35,14 +35,18 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' CInt throws if the baud rate text is not a number.
+    ''' A baud rate text that is not a number, or a setting the open port refuses, is shown and the port is left as it was.
     ''' </summary>
     Private Sub btnOpenPort_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenPort.Click
 
         txtRx.Text = String.Empty
 
         'try to open the port
-        PortCom.PortOpen(cboComPort.Text, CInt(cboBaudRate.Text))
+        Try
+            PortCom.PortOpen(cboComPort.Text, CInt(cboBaudRate.Text))
+        Catch BadSetting As Exception
+            MsgBox("Error opening: " & BadSetting.Message)
+        End Try
 
     End Sub
 

@@ -2,8 +2,9 @@
 ' DataReceived on Linux, throws NotImplementedException when ReceivedBytesThreshold is set, and
 ' fails to open a pseudo-terminal in its DTR ioctl. This one holds only what SerialCom and frmMain
 ' call. Open opens the device, sets the line raw with stty, and starts a background reader that
-' buffers what arrives and raises DataReceived once ReceivedBytesThreshold bytes wait. Settings
-' that a pseudo-terminal has no use for are plain properties.
+' buffers what arrives and raises DataReceived once ReceivedBytesThreshold bytes wait. As in the
+' real one, PortName can't be changed while the port is open. Settings that a pseudo-terminal has
+' no use for are plain properties.
 Namespace Global.System.IO.Ports
 
     Public Class SerialDataReceivedEventArgs
@@ -11,7 +12,16 @@ Namespace Global.System.IO.Ports
     End Class
 
     Public Class SerialPort
+        Private Name As String
         Public Property PortName As String
+            Get
+                Return Name
+            End Get
+            Set(ByVal Value As String)
+                If IsOpen Then Throw New InvalidOperationException("'PortName' cannot be set while the port is open.")
+                Name = Value
+            End Set
+        End Property
         Public Property BaudRate As Integer = 9600
         Public Property Parity As Parity
         Public Property StopBits As StopBits = StopBits.One

@@ -23,6 +23,7 @@ Public Class GatewayRxTests
             Main.Show()
             Main.cboComPort.Text = FarEnd.PortName
             Main.btnOpenPort.PerformClick()
+            Assert.Equal({"Error opening: 'PortName' cannot be set while the port is open."}, MessagesOf(AddressOf Main.btnOpenPort.PerformClick))
             Gateway.Send(Confirm)
             PumpUntil(Function() Main.txtRx.Text <> String.Empty)
             Assert.Equal(Confirm & " " & vbCrLf, Main.txtRx.Text)
@@ -36,6 +37,12 @@ Public Class GatewayRxTests
             Assert.Equal(String.Empty, Main.txtRx.Text & Main.DecodeBox.Text)
 
             Main.btnClosePort.PerformClick()
+            Gateway.Send(Confirm)
+            PumpUntil(Function() False, 500)
+            Assert.Equal(String.Empty, Main.txtRx.Text)
+
+            Main.cboBaudRate.Text = "fast"
+            Assert.Equal({"Error opening: Conversion from string ""fast"" to type 'Integer' is not valid."}, MessagesOf(AddressOf Main.btnOpenPort.PerformClick))
             Gateway.Send(Confirm)
             PumpUntil(Function() False, 500)
             Assert.Equal(String.Empty, Main.txtRx.Text)
@@ -53,9 +60,12 @@ Public Class GatewayRxTests
             Gateway.Send("00 0C 02 6F 79")
             Gateway.Send("00 00 00 00 00 00 08 08 00 85")
             Gateway.Send(Confirm & " " & Empty)
+            ' 16 bytes held and 256 more in one read: more than the array has room for.
+            Gateway.Send(Confirm.Substring(0, 47))
+            Gateway.Send("85" & String.Concat(Enumerable.Repeat(" " & Confirm, 15)))
             Com.PortClose()
         End Using
-        Assert.Equal({Confirm, Confirm, Empty}, Frames)
+        Assert.Equal({Confirm, Confirm, Empty}.Concat(Enumerable.Repeat(Confirm, 16)), Frames)
     End Sub
 
     <Fact>
@@ -112,6 +122,21 @@ Public Class GatewayRxTests
         Dim Dialog As frmAPSDE_DATA_Request = Global.GatewayRx.My.Forms.frmAPSDE_DATA_Request
         AddHandler Dialog.Shown, Sub() Answer(Dialog)
     End Sub
+
+    ''' <summary>Runs Act, closing each message box it shows, and gives back their texts.</summary>
+    Private Shared Function MessagesOf(ByVal Act As Action) As List(Of String)
+        Dim Messages As New List(Of String)
+        Using Watch As New Timer With {.Interval = 100, .Enabled = True}
+            AddHandler Watch.Tick, Sub()
+                                       For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(Open) Open.Modal).ToList()
+                                           Messages.Add(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                                           Box.Close()
+                                       Next
+                                   End Sub
+            Act()
+        End Using
+        Return Messages
+    End Function
 
     ''' <summary>Lets the window handle its messages until Done or the time is up.</summary>
     Private Shared Sub PumpUntil(ByVal Done As Func(Of Boolean), Optional ByVal Milliseconds As Integer = 5000)
