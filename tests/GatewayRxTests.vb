@@ -1,6 +1,6 @@
 ''' <summary>
 ''' One test a job of GatewayRx, each through the program's own classes as it joins them, with a
-''' pseudo-terminal as the gateway board's end of the cable. None may reach a MsgBox: it blocks the run.
+''' pseudo-terminal as the gateway board's end of the cable. A MsgBox blocks the run unless MessagesOf closes it.
 ''' </summary>
 Public Class GatewayRxTests
     ' An APSDE-DATA.Confirm with Status Success, and a frame with no payload; both with a right check byte.
