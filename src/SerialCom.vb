@@ -51,9 +51,9 @@ Public Class SerialCom
             GatewayPort.Open()
             ComOpen = GatewayPort.IsOpen
 
-        Catch UnArmedException As Exception
+        Catch OpenException As Exception
             ComOpen = False
-            MsgBox("Error opening: " & UnArmedException.Message)
+            MsgBox("Error opening: " & OpenException.Message)
         End Try
 
         ' The receive state is reset only after a successful open, so every session starts by

@@ -10,20 +10,19 @@ Public Class frmAPSDE_DATA_Request
         Dim tmpGpS As New List(Of String)
         Dim tmpByteArr As Byte()
 
-        'DstAddrMode
         Dim tmpBytes As New List(Of Byte)
 
-        'FrameControl
+        'Sync
         tmpBytes.Add(&H2)
         FrameBytes.Add(tmpBytes.ToArray)
         tmpBytes.Clear()
 
-        'FrameCheck
+        'OpGroup
         tmpBytes.Add(&H9C)
         FrameBytes.Add(tmpBytes.ToArray)
         tmpBytes.Clear()
 
-        'Length
+        'OpCode
         tmpBytes.Add(&H0)
         FrameBytes.Add(tmpBytes.ToArray)
         tmpBytes.Clear()
@@ -65,7 +64,7 @@ Public Class frmAPSDE_DATA_Request
         Dim bytes As New List(Of Byte)
         Dim FrameControl() As Byte = {&H0}
         Dim varTxtBox As TextBox
-        Dim NoOfControls As New Dictionary(Of Integer, String)
+        Dim TextBoxNames As New Dictionary(Of Integer, String)
 
         For Each ctl As Control In Me.Controls
 
@@ -73,14 +72,14 @@ Public Class frmAPSDE_DATA_Request
                 If ctl.Name = "txtAPSDEDATARequest" Then
                     Continue For
                 End If
-                NoOfControls.Add(ctl.TabIndex, ctl.Name)
+                TextBoxNames.Add(ctl.TabIndex, ctl.Name)
             End If
         Next
 
         ' Fields are read in TabIndex order, not Controls order, so the ten input boxes need
         ' TabIndex 0 to 9 with no gaps or repeats.
-        For xTB As Integer = 0 To NoOfControls.Count - 1
-            Dim hexString As String = Controls.Item(NoOfControls.Item(xTB)).Text
+        For xTB As Integer = 0 To TextBoxNames.Count - 1
+            Dim hexString As String = Controls.Item(TextBoxNames.Item(xTB)).Text
             ' This drops the first two characters unchecked, so every field must start with "0x".
             hexString = hexString.Substring(2)
             If hexString.Length Mod 2 <> 0 Then

@@ -76,7 +76,7 @@ Public Class frmMain
         PortCom.SendData()
     End Sub
 
-    Private Sub PortComm_evMsgReceived(ByVal RxBytes As List(Of Byte), ByVal CrcOk As Boolean) Handles PortCom.evMsgReceived
+    Private Sub PortCom_evMsgReceived(ByVal RxBytes As List(Of Byte), ByVal CrcOk As Boolean) Handles PortCom.evMsgReceived
 
         ' Invoke runs UpdateForm on the thread that owns the form and waits for it to finish, so
         ' the controls are only touched from that thread.
