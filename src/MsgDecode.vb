@@ -16,8 +16,6 @@ Public Class MsgDecode
         Dim doc As XDocument = XDocument.Load("C:\Program Files\Freescale\Test Tool 12\Xml\ZigBeePro.xml")
         '
         ' For storing contents of xml elements
-        Dim ParmList As New List(Of String)               ' List to store contents of Xlinq objects ParmName & ParmSize
-        Dim ParmTextList As New List(Of String)
         Dim ElementDictionary As New Dictionary(Of String, String)      ' Dictionary to store name (key) / value (value) of child elements of Parm
         Dim ParmDictionary As New Dictionary(Of String, String)         ' Dictionary to store name (key) / value (value) of child elements in the Parm.FieldValues (if present)
         '
@@ -39,7 +37,7 @@ Public Class MsgDecode
             Dim Query = HeaderQuery.Elements()
             '
             ' Add to the Rx Text List
-            RxText.Add(Query(0).Value.ToString())                       ' For now include the CmdText from 1st Cmd in the Query
+            RxText.Add(Query(0).Value)                                  ' For now include the CmdText from 1st Cmd in the Query
             RxText.Add("Sync" & vbTab & "[1 byte]" & vbTab & String.Format("{0:X2}", RxByteList(0)))
             RxText.Add("OpGroup" & vbTab & "[1 byte]" & vbTab & String.Format("{0:X2}", RxByteList(1)))
             RxText.Add("OpCode" & vbTab & "[1 byte]" & vbTab & String.Format("{0:X2}", RxByteList(2)))
@@ -66,7 +64,7 @@ Public Class MsgDecode
                     ' name throw on Add.
                     If Not Field.HasElements Then
                         ' Can't add to dictionary if the key value appears more than once so do this for the non-parm sub-elements
-                        ElementDictionary.Add(Field.Name.ToString(), Field.Value.ToString())        ' Add the names and values of the children element to the dictionary (valid ones only)
+                        ElementDictionary.Add(Field.Name.ToString(), Field.Value)                   ' Add the names and values of the children element to the dictionary (valid ones only)
                     Else
                         '
                         ' 2nd level of elements, starting with the ones containing the Parm.Fieldvalues element

@@ -189,8 +189,6 @@ Public Class SerialCom
 
     Public Sub DataRequest()
 
-        Dim frm As New frmAPSDE_DATA_Request
-
         Dim frmAPSDE_DATA_Request_Result As DialogResult = frmAPSDE_DATA_Request.ShowDialog()
         ' ListBytes changes only when the dialog returns OK. A cancel leaves the previous frame to
         ' be sent.

@@ -5,10 +5,7 @@ Public Class frmAPSDE_DATA_Request
 
     Public Sub frmAPSDE_DATA_Request_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim ByteContainers As New List(Of Byte())
-        Dim tmpGp As New List(Of Byte())
         Dim tmpGpS As New List(Of String)
-        Dim tmpByteArr As Byte()
 
         Dim tmpBytes As New List(Of Byte)
 
@@ -44,7 +41,7 @@ Public Class frmAPSDE_DATA_Request
 
         For Each hex As Byte() In HBytes
             For Each byte1 As Byte In hex
-                temps += String.Format("{0:X2}", byte1).ToUpper
+                temps += String.Format("{0:X2}", byte1)
             Next
             ' Each field becomes one "0x" token, so a multi-byte field shows as one token.
             HStrings.Add("0x" + temps)
@@ -63,7 +60,6 @@ Public Class frmAPSDE_DATA_Request
         Dim hexBytes As New List(Of Byte())
         Dim bytes As New List(Of Byte)
         Dim FrameControl() As Byte = {&H0}
-        Dim varTxtBox As TextBox
         Dim TextBoxNames As New Dictionary(Of Integer, String)
 
         For Each ctl As Control In Me.Controls
@@ -89,7 +85,7 @@ Public Class frmAPSDE_DATA_Request
 
             Dim x As Integer
             For x = 0 To hexString.Length - 1 Step 2
-                bytes.Add(Convert.ToByte(Convert.ToUInt32(hexString.Substring(x, 2), 16)))
+                bytes.Add(Convert.ToByte(hexString.Substring(x, 2), 16))
             Next
             hexBytes.Add(bytes.ToArray)
             bytes.Clear()

@@ -88,7 +88,6 @@ Public Class frmMain
 
         Dim Decoded As New List(Of String)
         Dim RxByteString As String = String.Empty
-        RxByteString = String.Empty
 
         For Each RxByte As Byte In RxByteList
 
